@@ -31,10 +31,9 @@ Module Main
             Select Case frmR.NextActionToTake
                 Case frmRegister.Action.QuitProgram
                     End
-                Case frmRegister.Action.RunProgram
+                Case frmRegister.Action.RunProgram, frmRegister.Action.RunTrial
                     Dim frmM As New frmMain
                     frmM.ShowDialog()
-                Case frmRegister.Action.RunTrial
             End Select
         Else
             gblnActivated = True

@@ -29,6 +29,7 @@ Public Class frmAbout
             Me.lblEvaluation.Visible = False
         Else
             Me.lblEvaluation.Visible = True
+            Me.lblRegistered.Visible = False
         End If
     End Sub
 

@@ -553,11 +553,17 @@ Partial Public Class frmPrintDocuments
                 intResult = PrintDialogPreview.ShowDialog()
                 If intResult = DialogResult.OK Then
                     pdPreview.PrinterSettings = PrintDialogPreview.PrinterSettings
+                    ' Under Mono the preview control leaves its own preview controller on the
+                    ' document, so printing needs a controller that sends the pages to the printer.
+                    pdPreview.PrintController = New System.Drawing.Printing.StandardPrintController
                     ' Each Print call fires BeginPrint, so every copy restarts from the first row
-                    ' and page 1.
-                    For intCopies = 1 To PrintDialogPreview.PrinterSettings.Copies
+                    ' and page 1. Each call is one copy, so the printer is asked for one per job.
+                    Dim intCopyCount As Short = PrintDialogPreview.PrinterSettings.Copies
+                    pdPreview.PrinterSettings.Copies = 1
+                    For intCopies = 1 To intCopyCount
                         pdPreview.Print()
                     Next
+                    pdPreview.PrinterSettings.Copies = intCopyCount
                 End If
             ' The Zoom button itself returns to automatic zoom. The fixed levels come from its
             ' drop-down menu.
