@@ -117,7 +117,7 @@ Partial Class frmMain
         Me.Menu = Me.mnuMain
         Me.Name = "frmMain"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Book Manager"
+        Me.Text = "Book Collection"
         CType(Me.grdBooks, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

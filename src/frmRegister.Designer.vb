@@ -120,7 +120,7 @@ Partial Class frmRegister
         Me.MinimizeBox = False
         Me.Name = "frmRegister"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Register Book Manager"
+        Me.Text = "Register Book Collection"
         Me.ResumeLayout(False)
 
     End Sub
