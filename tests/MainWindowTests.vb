@@ -124,8 +124,8 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' After the preview has rendered, Print with two copies sends two jobs to the default
-    ''' printer, which leaves them as two PDF files in ~/PDF.
+    ''' After the preview has rendered, Print with two copies sends two jobs of one copy each to
+    ''' the default printer, which leaves them as two PDF files in ~/PDF.
     ''' </summary>
     <Fact()>
     Public Sub PrintWithTwoCopiesSendsTwoJobsToThePrinter()
@@ -150,6 +150,10 @@ Public Class MainWindowTests
             Threading.Thread.Sleep(500)
         Next
         Assert.Equal(intBefore + 2, fnCount())
+        ' Each job is one copy of the one-page report.
+        For Each strFile As String In IO.Directory.GetFiles(strPdf, "*.pdf").OrderByDescending(Function(f) IO.File.GetLastWriteTime(f)).Take(2)
+            Assert.Single(Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(strFile), "/Type\s*/Page[^s]"))
+        Next
     End Sub
 
 End Class
