@@ -28,14 +28,10 @@ Public Class frmMain
     Private Sub mnuPrintTitle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrintTitle.Click
         Dim dsSorted As New DsBooks
         Dim drRow As DataRow
-        For Each drRow In DsBooks1.tblAuthor.Rows
-            dsSorted.tblAuthor.ImportRow(drRow)
-        Next
-        For Each drRow In DsBooks1.tblGenre.Rows
-            dsSorted.tblGenre.ImportRow(drRow)
-        Next
-        For Each drRow In DsBooks1.tblBinding.Rows
-            dsSorted.tblBinding.ImportRow(drRow)
+        For Each tblParent As DataTable In New DataTable() {DsBooks1.tblAuthor, DsBooks1.tblGenre, DsBooks1.tblBinding}
+            For Each drRow In tblParent.Rows
+                dsSorted.Tables(tblParent.TableName).ImportRow(drRow)
+            Next
         Next
         For Each drRow In DsBooks1.tblBooks.Select("", "fldTitle")
             dsSorted.tblBooks.ImportRow(drRow)
