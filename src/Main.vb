@@ -66,7 +66,11 @@ Module Main
             xmlReader.DtdProcessing = DtdProcessing.Ignore
             Dim xmlDocument As XmlDocument = New XmlDocument()
 
-            xmlDocument.Load(xmlReader)
+            Try
+                xmlDocument.Load(xmlReader)
+            Finally
+                xmlReader.Close()
+            End Try
             Dim xmlNodeList As XmlNodeList = xmlDocument.SelectNodes("/XML_DIZ_INFO/Program_Info")
             Dim xmlNode As XmlNode = xmlNodeList(0)
 

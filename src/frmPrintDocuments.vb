@@ -58,6 +58,7 @@ Partial Public Class frmPrintDocuments
         Dim tempLine As Integer = intTopMargin
         Dim fntHeader As New Font("Arial", 9)
         Dim fntTitle As New Font("Arial", 12)
+        Dim penRule As New Pen(Color.Black, 2)
         Dim intColumnGap As Integer = 20
         Dim intTitleWidth As Integer = 300
         Dim intAuthorWidth As Integer = 200
@@ -112,7 +113,7 @@ Partial Public Class frmPrintDocuments
                     CType(intQtyWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 tempLine = tempLine + fntTitle.Height
-                e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
 
                 tempLine = tempLine + 5
 
@@ -156,16 +157,16 @@ Partial Public Class frmPrintDocuments
                     ' Moves down by the taller of the two text heights plus 2, then draws a rule
                     ' and adds 5 more units of space before the next row.
                     tempLine = tempLine + (intTempHeight + 2)
-                    e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                    e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
 
                     tempLine = tempLine + 5
 
                     ' Advanced before the page test, so the next page starts with the following
                     ' book. The test runs after the row is drawn, so the last row on a page may
-                    ' reach below the threshold.
+                    ' reach below the threshold; after the last book no page follows.
                     mintCurrentRow += 1
 
-                    If tempLine >= intPageBottom - 35 Then
+                    If tempLine >= intPageBottom - 35 AndAlso mintCurrentRow < mdsBooks.tblBooks.Rows.Count Then
                         bolNewPage = True
                         Exit For
                     End If
@@ -198,7 +199,7 @@ Partial Public Class frmPrintDocuments
                     CType(intQtyWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 tempLine = tempLine + fntTitle.Height
-                e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
 
                 tempLine = tempLine + 5
 
@@ -221,7 +222,7 @@ Partial Public Class frmPrintDocuments
                         e.Graphics.DrawString(dsAuthorRow.fldAuthor, fntTitle, Brushes.Black, CType(intBottomMargin - 15, Single), CType(tempLine, Single))
                         tempLine = tempLine + (fntTitle.Height + 2)
 
-                        e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                        e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
 
                         tempLine = tempLine + 5
 
@@ -275,7 +276,7 @@ Partial Public Class frmPrintDocuments
                             CType(intQtyWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             tempLine = tempLine + (intTempHeight + 2)
-                            e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                            e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
 
                             tempLine = tempLine + 5
 
@@ -287,10 +288,12 @@ Partial Public Class frmPrintDocuments
                     Next
                     ' Only a full scan of tblBooks finishes a group. The book index then restarts
                     ' at 0, which makes the next group draw its heading. A break on the very last
-                    ' book also lands here, so that group is not repeated on the next page.
+                    ' book also lands here, so that group is not repeated on the next page, and
+                    ' the page ends only if the next group's heading finds it full.
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
                         mintCurrentAuthor += 1
+                        bolNewPage = False
                     End If
                 Next
 
@@ -320,7 +323,7 @@ Partial Public Class frmPrintDocuments
                     CType(intQtyWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 tempLine = tempLine + fntTitle.Height
-                e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
 
                 tempLine = tempLine + 5
 
@@ -336,7 +339,7 @@ Partial Public Class frmPrintDocuments
                         e.Graphics.DrawString(dsBindingRow.fldBinding, fntTitle, Brushes.Black, CType(intBottomMargin - 15, Single), CType(tempLine, Single))
                         tempLine = tempLine + (fntTitle.Height + 2)
 
-                        e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, _
+                        e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, _
                         e.PageBounds.Width - intBottomMargin, tempLine)
 
                         tempLine = tempLine + 5
@@ -380,7 +383,7 @@ Partial Public Class frmPrintDocuments
                             CType(intQtyWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             tempLine = tempLine + (intTempHeight + 2)
-                            e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                            e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
 
                             tempLine = tempLine + 5
 
@@ -393,6 +396,7 @@ Partial Public Class frmPrintDocuments
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
                         mintCurrentAuthor += 1
+                        bolNewPage = False
                     End If
                 Next
 
@@ -421,7 +425,7 @@ Partial Public Class frmPrintDocuments
                     CType(intQtyWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 tempLine = tempLine + fntTitle.Height
-                e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
 
                 tempLine = tempLine + 5
 
@@ -437,7 +441,7 @@ Partial Public Class frmPrintDocuments
                         e.Graphics.DrawString(dsGenreRow.fldGenre, fntTitle, Brushes.Black, CType(intBottomMargin - 15, Single), CType(tempLine, Single))
                         tempLine = tempLine + (fntTitle.Height + 2)
 
-                        e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, _
+                        e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, _
                         e.PageBounds.Width - intBottomMargin, tempLine)
 
                         tempLine = tempLine + 5
@@ -481,7 +485,7 @@ Partial Public Class frmPrintDocuments
                             CType(intQtyWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             tempLine = tempLine + (intTempHeight + 2)
-                            e.Graphics.DrawLine(New Pen(Color.Black, 2), intBottomMargin, tempLine, _
+                            e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, _
                             e.PageBounds.Width - intBottomMargin, tempLine)
 
                             tempLine = tempLine + 5
@@ -495,6 +499,7 @@ Partial Public Class frmPrintDocuments
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
                         mintCurrentAuthor += 1
+                        bolNewPage = False
                     End If
                 Next
 
@@ -530,6 +535,11 @@ Partial Public Class frmPrintDocuments
             ' set again on every full render.
             numPage.Maximum = CType(mintCurrentPage, Decimal)
         End If
+
+        fntHeader.Dispose()
+        fntTitle.Dispose()
+        penRule.Dispose()
+        FmtStr.Dispose()
     End Sub
 
     Private Sub pdPreview_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles pdPreview.BeginPrint
