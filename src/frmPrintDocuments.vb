@@ -280,20 +280,18 @@ Partial Public Class frmPrintDocuments
 
                             tempLine = tempLine + 5
 
-                            If tempLine >= intPageBottom - 35 Then
+                            If tempLine >= intPageBottom - 35 AndAlso mintCurrentRow < mdsBooks.tblBooks.Rows.Count Then
                                 bolNewPage = True
                                 Exit For
                             End If
                         End If
                     Next
                     ' Only a full scan of tblBooks finishes a group. The book index then restarts
-                    ' at 0, which makes the next group draw its heading. A break on the very last
-                    ' book also lands here, so that group is not repeated on the next page, and
-                    ' the page ends only if the next group's heading finds it full.
+                    ' at 0, which makes the next group draw its heading. The very last book never
+                    ' breaks the page, so the next group's heading check decides whether it ends.
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
                         mintCurrentAuthor += 1
-                        bolNewPage = False
                     End If
                 Next
 
@@ -387,7 +385,7 @@ Partial Public Class frmPrintDocuments
 
                             tempLine = tempLine + 5
 
-                            If tempLine >= intPageBottom - 35 Then
+                            If tempLine >= intPageBottom - 35 AndAlso mintCurrentRow < mdsBooks.tblBooks.Rows.Count Then
                                 bolNewPage = True
                                 Exit For
                             End If
@@ -396,7 +394,6 @@ Partial Public Class frmPrintDocuments
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
                         mintCurrentAuthor += 1
-                        bolNewPage = False
                     End If
                 Next
 
@@ -490,7 +487,7 @@ Partial Public Class frmPrintDocuments
 
                             tempLine = tempLine + 5
 
-                            If tempLine >= intPageBottom - 35 Then
+                            If tempLine >= intPageBottom - 35 AndAlso mintCurrentRow < mdsBooks.tblBooks.Rows.Count Then
                                 bolNewPage = True
                                 Exit For
                             End If
@@ -499,7 +496,6 @@ Partial Public Class frmPrintDocuments
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
                         mintCurrentAuthor += 1
-                        bolNewPage = False
                     End If
                 Next
 
