@@ -49,12 +49,12 @@ Partial Public Class frmPrintDocuments
         Dim intI As Integer
         ' Used as the left edge of the first column and as the inset of the right end of every
         ' rule line.
-        Dim intBottomMargin As Integer = 50
+        Dim intSideMargin As Integer = 50
         Dim intTopMargin As Integer = 35
         ' The break test compares against intPageBottom - 35, which is 70 units above the page
         ' edge. That leaves room for the page number drawn at intPageBottom - 15.
         Dim intPageBottom As Integer = e.PageBounds.Bottom - 35
-        Dim intPageRight As Integer = e.PageBounds.Width - intBottomMargin
+        Dim intPageRight As Integer = e.PageBounds.Width - intSideMargin
         Dim tempLine As Integer = intTopMargin
         Dim fntHeader As New Font("Arial", 9)
         Dim fntTitle As New Font("Arial", 12)
@@ -85,7 +85,7 @@ Partial Public Class frmPrintDocuments
         Select Case mSortType
             Case SortType.Alpha
 
-                e.Graphics.DrawImage(ImageList1.Images.Item(0), New Point(intBottomMargin, intTopMargin))
+                e.Graphics.DrawImage(ImageList1.Images.Item(0), New Point(intSideMargin, intTopMargin))
                 e.Graphics.DrawString(Today, fntTitle, Brushes.Black, _
                 CType(intPageRight - 50, Single), CType(intTopMargin, Single))
 
@@ -95,25 +95,25 @@ Partial Public Class frmPrintDocuments
 
                 'Draw column headings
                 e.Graphics.DrawString("Title", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
                     CType(intTitleWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("Author", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intAuthorWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 ' Column left edges are 50, 370 (50 + 300 + 20), 590 and 710, and the Qty column
                 ' ends at 760. All four reports use the same offsets.
                 e.Graphics.DrawString("ISBN", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intISBNWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("Qty", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intQtyWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 tempLine = tempLine + fntTitle.Height
-                e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                e.Graphics.DrawLine(penRule, intSideMargin, tempLine, e.PageBounds.Width - intSideMargin, tempLine)
 
                 tempLine = tempLine + 5
 
@@ -130,7 +130,7 @@ Partial Public Class frmPrintDocuments
 
                     'Draw Title
                     e.Graphics.DrawString(dsBooksRow.fldTitle, fntHeader, Brushes.Black, _
-                        New RectangleF(CType(intBottomMargin, Single), CType(tempLine, Single), _
+                        New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
                         CType(intTitleWidth, Single), CType(intMaxRows, Single)))
 
                     'Draw Author
@@ -141,23 +141,23 @@ Partial Public Class frmPrintDocuments
                         intTempHeight = intAuthorHeight
                     End If
                     e.Graphics.DrawString(dsBooksRow.tblAuthorRow.fldAuthor, fntHeader, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intAuthorWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                     'Draw ISBN
                     e.Graphics.DrawString(dsBooksRow.fldISBN, fntHeader, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intISBNWidth, Single), CType(intAuthorHeight, Single)))
 
                     'Draw Qty
                     e.Graphics.DrawString(CStr(dsBooksRow.fldQuantity), fntHeader, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intQtyWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                     ' Moves down by the taller of the two text heights plus 2, then draws a rule
                     ' and adds 5 more units of space before the next row.
                     tempLine = tempLine + (intTempHeight + 2)
-                    e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                    e.Graphics.DrawLine(penRule, intSideMargin, tempLine, e.PageBounds.Width - intSideMargin, tempLine)
 
                     tempLine = tempLine + 5
 
@@ -175,7 +175,7 @@ Partial Public Class frmPrintDocuments
 
             Case SortType.Author
 
-                e.Graphics.DrawImage(ImageList1.Images.Item(0), New Point(intBottomMargin, intTopMargin))
+                e.Graphics.DrawImage(ImageList1.Images.Item(0), New Point(intSideMargin, intTopMargin))
                 e.Graphics.DrawString(Today, fntTitle, Brushes.Black, _
                 CType(intPageRight - 50, Single), CType(intTopMargin, Single))
 
@@ -183,23 +183,23 @@ Partial Public Class frmPrintDocuments
 
                 'Draw column headings
                 e.Graphics.DrawString("Title", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
                     CType(intTitleWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("Genre", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intAuthorWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("ISBN", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intISBNWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("Qty", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intQtyWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 tempLine = tempLine + fntTitle.Height
-                e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                e.Graphics.DrawLine(penRule, intSideMargin, tempLine, e.PageBounds.Width - intSideMargin, tempLine)
 
                 tempLine = tempLine + 5
 
@@ -219,10 +219,10 @@ Partial Public Class frmPrintDocuments
                             bolNewPage = True
                             Exit For
                         End If
-                        e.Graphics.DrawString(dsAuthorRow.fldAuthor, fntTitle, Brushes.Black, CType(intBottomMargin - 15, Single), CType(tempLine, Single))
+                        e.Graphics.DrawString(dsAuthorRow.fldAuthor, fntTitle, Brushes.Black, CType(intSideMargin - 15, Single), CType(tempLine, Single))
                         tempLine = tempLine + (fntTitle.Height + 2)
 
-                        e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                        e.Graphics.DrawLine(penRule, intSideMargin, tempLine, e.PageBounds.Width - intSideMargin, tempLine)
 
                         tempLine = tempLine + 5
 
@@ -251,7 +251,7 @@ Partial Public Class frmPrintDocuments
 
                             'Draw Title
                             e.Graphics.DrawString(dsBooksRow.fldTitle, fntHeader, Brushes.Black, _
-                                New RectangleF(CType(intBottomMargin, Single), CType(tempLine, Single), _
+                                New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
                                 CType(intTitleWidth, Single), CType(intMaxRows, Single)))
 
                             'Draw Genre
@@ -262,21 +262,21 @@ Partial Public Class frmPrintDocuments
                                 intTempHeight = intAuthorHeight
                             End If
                             e.Graphics.DrawString(dsBooksRow.tblGenreRow.fldGenre, fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intAuthorWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             'Draw ISBN
                             e.Graphics.DrawString(dsBooksRow.fldISBN, fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intISBNWidth, Single), CType(intAuthorHeight, Single)))
 
                             'Draw Qty
                             e.Graphics.DrawString(CStr(dsBooksRow.fldQuantity), fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intQtyWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             tempLine = tempLine + (intTempHeight + 2)
-                            e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                            e.Graphics.DrawLine(penRule, intSideMargin, tempLine, e.PageBounds.Width - intSideMargin, tempLine)
 
                             tempLine = tempLine + 5
 
@@ -297,7 +297,7 @@ Partial Public Class frmPrintDocuments
 
             Case SortType.Binding
 
-                e.Graphics.DrawImage(ImageList1.Images.Item(0), New Point(intBottomMargin, intTopMargin))
+                e.Graphics.DrawImage(ImageList1.Images.Item(0), New Point(intSideMargin, intTopMargin))
                 e.Graphics.DrawString(Today, fntTitle, Brushes.Black, _
                 CType(intPageRight - 50, Single), CType(intTopMargin, Single))
 
@@ -305,23 +305,23 @@ Partial Public Class frmPrintDocuments
 
                 'Draw column headings
                 e.Graphics.DrawString("Title", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
                     CType(intTitleWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("Author", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intAuthorWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("ISBN", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intISBNWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("Qty", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intQtyWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 tempLine = tempLine + fntTitle.Height
-                e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                e.Graphics.DrawLine(penRule, intSideMargin, tempLine, e.PageBounds.Width - intSideMargin, tempLine)
 
                 tempLine = tempLine + 5
 
@@ -334,11 +334,11 @@ Partial Public Class frmPrintDocuments
                             bolNewPage = True
                             Exit For
                         End If
-                        e.Graphics.DrawString(dsBindingRow.fldBinding, fntTitle, Brushes.Black, CType(intBottomMargin - 15, Single), CType(tempLine, Single))
+                        e.Graphics.DrawString(dsBindingRow.fldBinding, fntTitle, Brushes.Black, CType(intSideMargin - 15, Single), CType(tempLine, Single))
                         tempLine = tempLine + (fntTitle.Height + 2)
 
-                        e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, _
-                        e.PageBounds.Width - intBottomMargin, tempLine)
+                        e.Graphics.DrawLine(penRule, intSideMargin, tempLine, _
+                        e.PageBounds.Width - intSideMargin, tempLine)
 
                         tempLine = tempLine + 5
 
@@ -358,7 +358,7 @@ Partial Public Class frmPrintDocuments
                             intTempHeight = intMaxRows
                             'Draw Title
                             e.Graphics.DrawString(dsBooksRow.fldTitle, fntHeader, Brushes.Black, _
-                                New RectangleF(CType(intBottomMargin, Single), CType(tempLine, Single), _
+                                New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
                                 CType(intTitleWidth, Single), CType(intMaxRows, Single)))
 
                             'Draw Author
@@ -367,21 +367,21 @@ Partial Public Class frmPrintDocuments
                                 intTempHeight = intAuthorHeight
                             End If
                             e.Graphics.DrawString(dsBooksRow.tblAuthorRow.fldAuthor, fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intAuthorWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             'Draw ISBN
                             e.Graphics.DrawString(dsBooksRow.fldISBN, fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intISBNWidth, Single), CType(intAuthorHeight, Single)))
 
                             'Draw Qty
                             e.Graphics.DrawString(CStr(dsBooksRow.fldQuantity), fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intQtyWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             tempLine = tempLine + (intTempHeight + 2)
-                            e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                            e.Graphics.DrawLine(penRule, intSideMargin, tempLine, e.PageBounds.Width - intSideMargin, tempLine)
 
                             tempLine = tempLine + 5
 
@@ -399,30 +399,30 @@ Partial Public Class frmPrintDocuments
 
             Case SortType.Genre
 
-                e.Graphics.DrawImage(ImageList1.Images.Item(0), New Point(intBottomMargin, intTopMargin))
+                e.Graphics.DrawImage(ImageList1.Images.Item(0), New Point(intSideMargin, intTopMargin))
                 e.Graphics.DrawString(Today, fntTitle, Brushes.Black, CType(intPageRight - 50, Single), CType(intTopMargin, Single))
 
                 tempLine = tempLine + ImageList1.Images.Item(0).Height + 15
 
                 'Draw column headings
                 e.Graphics.DrawString("Title", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
                     CType(intTitleWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("Author", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intAuthorWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("ISBN", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intISBNWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 e.Graphics.DrawString("Qty", fntTitle, Brushes.Black, _
-                    New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
+                    New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
                     CType(intQtyWidth, Single), CType(fntTitle.Height, Single)), FmtStr)
 
                 tempLine = tempLine + fntTitle.Height
-                e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, e.PageBounds.Width - intBottomMargin, tempLine)
+                e.Graphics.DrawLine(penRule, intSideMargin, tempLine, e.PageBounds.Width - intSideMargin, tempLine)
 
                 tempLine = tempLine + 5
 
@@ -435,11 +435,11 @@ Partial Public Class frmPrintDocuments
                             bolNewPage = True
                             Exit For
                         End If
-                        e.Graphics.DrawString(dsGenreRow.fldGenre, fntTitle, Brushes.Black, CType(intBottomMargin - 15, Single), CType(tempLine, Single))
+                        e.Graphics.DrawString(dsGenreRow.fldGenre, fntTitle, Brushes.Black, CType(intSideMargin - 15, Single), CType(tempLine, Single))
                         tempLine = tempLine + (fntTitle.Height + 2)
 
-                        e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, _
-                        e.PageBounds.Width - intBottomMargin, tempLine)
+                        e.Graphics.DrawLine(penRule, intSideMargin, tempLine, _
+                        e.PageBounds.Width - intSideMargin, tempLine)
 
                         tempLine = tempLine + 5
 
@@ -459,7 +459,7 @@ Partial Public Class frmPrintDocuments
                             intTempHeight = intMaxRows
                             'Draw Title
                             e.Graphics.DrawString(dsBooksRow.fldTitle, fntHeader, Brushes.Black, _
-                                New RectangleF(CType(intBottomMargin, Single), CType(tempLine, Single), _
+                                New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
                                 CType(intTitleWidth, Single), CType(intMaxRows, Single)))
 
                             'Draw Author
@@ -468,22 +468,22 @@ Partial Public Class frmPrintDocuments
                                 intTempHeight = intAuthorHeight
                             End If
                             e.Graphics.DrawString(dsBooksRow.tblAuthorRow.fldAuthor, fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intAuthorWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             'Draw ISBN
                             e.Graphics.DrawString(dsBooksRow.fldISBN, fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intISBNWidth, Single), CType(intAuthorHeight, Single)))
 
                             'Draw Qty
                             e.Graphics.DrawString(CStr(dsBooksRow.fldQuantity), fntHeader, Brushes.Black, _
-                            New RectangleF(CType(intBottomMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
+                            New RectangleF(CType(intSideMargin + intTitleWidth + intColumnGap + intAuthorWidth + intColumnGap + intISBNWidth + intColumnGap, Single), CType(tempLine, Single), _
                             CType(intQtyWidth, Single), CType(intAuthorHeight, Single)), FmtStr)
 
                             tempLine = tempLine + (intTempHeight + 2)
-                            e.Graphics.DrawLine(penRule, intBottomMargin, tempLine, _
-                            e.PageBounds.Width - intBottomMargin, tempLine)
+                            e.Graphics.DrawLine(penRule, intSideMargin, tempLine, _
+                            e.PageBounds.Width - intSideMargin, tempLine)
 
                             tempLine = tempLine + 5
 
@@ -507,16 +507,16 @@ Partial Public Class frmPrintDocuments
             ' Only the last page gets the total. It counts rows in tblBooks, not the sum of
             ' quantities. In grouped reports it also includes books that matched no group.
             tempLine = tempLine + 10
-            e.Graphics.DrawString("Total Titles: " & CStr(mdsBooks.tblBooks.Rows.Count), fntTitle, Brushes.Black, CType(intBottomMargin, Single), CType(tempLine, Single))
+            e.Graphics.DrawString("Total Titles: " & CStr(mdsBooks.tblBooks.Rows.Count), fntTitle, Brushes.Black, CType(intSideMargin, Single), CType(tempLine, Single))
         End If
 
         tempLine = intPageBottom - 15
         'Print page #
         e.Graphics.DrawString(CType(mintCurrentPage, String), fntTitle, _
             Brushes.Black, _
-            New RectangleF(CType(intBottomMargin, Single), _
+            New RectangleF(CType(intSideMargin, Single), _
             CType(tempLine, Single), _
-            CType(intPageRight - intBottomMargin, Single), _
+            CType(intPageRight - intSideMargin, Single), _
             CType(fntTitle.Height, Single)), FmtStr)
 
         ' bolNewPage is local, so each call decides afresh. It is set only where a loop exited
