@@ -24,7 +24,7 @@ Partial Public Class frmPrintDocuments
     ''' </summary>
     Private mintCurrentRow As Integer = 0
     Private mintCurrentPage As Integer = 1
-    Private mintCurrentAuthor As Integer = 0
+    Private mintCurrentGroup As Integer = 0
     Private mSortType As SortType
 
     ''' <summary>
@@ -203,10 +203,10 @@ Partial Public Class frmPrintDocuments
 
                 tempLine = tempLine + 5
 
-                ' mintCurrentAuthor is the resume index into whichever group table is printed:
+                ' mintCurrentGroup is the resume index into whichever group table is printed:
                 ' authors here, bindings and genres below. Each group scans all of tblBooks, so
                 ' the work grows as groups times books, and books keep table order within a group.
-                For intI = mintCurrentAuthor To mdsBooks.tblAuthor.Rows.Count - 1
+                For intI = mintCurrentGroup To mdsBooks.tblAuthor.Rows.Count - 1
                     dsAuthorRow = CType(mdsBooks.tblAuthor.Rows(intI), DsBooks.tblAuthorRow)
                     ' mintCurrentRow is 0 only when a group starts, so the heading prints once per
                     ' group and is not repeated when the group carries over to a new page. Every
@@ -230,7 +230,7 @@ Partial Public Class frmPrintDocuments
 
                     ' After a page break inside the book loop below, this outer loop still moves
                     ' on to the next group with mintCurrentRow above zero. The heading block is
-                    ' then skipped, and this check is what ends the page. mintCurrentAuthor was
+                    ' then skipped, and this check is what ends the page. mintCurrentGroup was
                     ' not advanced, so the next page resumes the same group.
                     If tempLine >= intPageBottom - 35 Then
                         bolNewPage = True
@@ -291,7 +291,7 @@ Partial Public Class frmPrintDocuments
                     ' breaks the page, so the next group's heading check decides whether it ends.
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
-                        mintCurrentAuthor += 1
+                        mintCurrentGroup += 1
                     End If
                 Next
 
@@ -325,9 +325,9 @@ Partial Public Class frmPrintDocuments
 
                 tempLine = tempLine + 5
 
-                ' Same paging scheme as the author report, with mintCurrentAuthor indexing
+                ' Same paging scheme as the author report, with mintCurrentGroup indexing
                 ' tblBinding rows.
-                For intI = mintCurrentAuthor To mdsBooks.tblBinding.Rows.Count - 1
+                For intI = mintCurrentGroup To mdsBooks.tblBinding.Rows.Count - 1
                     dsBindingRow = CType(mdsBooks.tblBinding.Rows(intI), DsBooks.tblBindingRow)
                     If mintCurrentRow = 0 Then
                         If tempLine >= intPageBottom - 35 Then
@@ -393,7 +393,7 @@ Partial Public Class frmPrintDocuments
                     Next
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
-                        mintCurrentAuthor += 1
+                        mintCurrentGroup += 1
                     End If
                 Next
 
@@ -426,9 +426,9 @@ Partial Public Class frmPrintDocuments
 
                 tempLine = tempLine + 5
 
-                ' Same paging scheme, with mintCurrentAuthor indexing tblGenre rows. Here the
+                ' Same paging scheme, with mintCurrentGroup indexing tblGenre rows. Here the
                 ' middle column shows the author.
-                For intI = mintCurrentAuthor To mdsBooks.tblGenre.Rows.Count - 1
+                For intI = mintCurrentGroup To mdsBooks.tblGenre.Rows.Count - 1
                     dsGenreRow = CType(mdsBooks.tblGenre.Rows(intI), DsBooks.tblGenreRow)
                     If mintCurrentRow = 0 Then
                         If tempLine >= intPageBottom - 35 Then
@@ -495,7 +495,7 @@ Partial Public Class frmPrintDocuments
                     Next
                     If mintCurrentRow >= mdsBooks.tblBooks.Rows.Count Then
                         mintCurrentRow = 0
-                        mintCurrentAuthor += 1
+                        mintCurrentGroup += 1
                     End If
                 Next
 
@@ -541,7 +541,7 @@ Partial Public Class frmPrintDocuments
     Private Sub pdPreview_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles pdPreview.BeginPrint
         mintCurrentPage = 1
         mintCurrentRow = 0
-        mintCurrentAuthor = 0
+        mintCurrentGroup = 0
     End Sub
 
     Private Sub numPage_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numPage.ValueChanged
