@@ -64,7 +64,7 @@ Partial Public Class frmPrintDocuments
         Dim intAuthorWidth As Integer = 200
         Dim intISBNWidth As Integer = 100
         Dim intQtyWidth As Integer = 50
-        Dim intCharHoriz As Integer = 50
+        Dim intCharTitle As Integer = 50
         Dim intCharAuthor As Integer = 33
         Dim bolNewPage As Boolean
         Dim dsAuthorRow As DsBooks.tblAuthorRow
@@ -74,7 +74,7 @@ Partial Public Class frmPrintDocuments
         Dim FmtStr As New StringFormat
         Dim intAuthorLoop As Integer
         Dim intAuthorHeight As Integer
-        Dim intMaxRows As Integer
+        Dim intTitleHeight As Integer
         Dim intTempHeight As Integer
 
         FmtStr.Alignment = StringAlignment.Center
@@ -122,16 +122,15 @@ Partial Public Class frmPrintDocuments
                 ' author column.
                 For intI = mintCurrentRow To mdsBooks.tblBooks.Rows.Count - 1
                     dsBooksRow = CType(mdsBooks.tblBooks.Rows(intI), DsBooks.tblBooksRow)
-                    ' This holds a height in page units, not a count. The title is taken to wrap
-                    ' every 50 characters, so a 120-character title gives Ceiling(2.4) = 3 lines
-                    ' times the font height.
-                    intMaxRows = CType(Math.Ceiling(dsBooksRow.fldTitle.Length / intCharHoriz) * fntHeader.Height, Integer)
-                    intTempHeight = intMaxRows
+                    ' The title is taken to wrap every 50 characters, so a 120-character title
+                    ' gives Ceiling(2.4) = 3 lines times the font height.
+                    intTitleHeight = CType(Math.Ceiling(dsBooksRow.fldTitle.Length / intCharTitle) * fntHeader.Height, Integer)
+                    intTempHeight = intTitleHeight
 
                     'Draw Title
                     e.Graphics.DrawString(dsBooksRow.fldTitle, fntHeader, Brushes.Black, _
                         New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
-                        CType(intTitleWidth, Single), CType(intMaxRows, Single)))
+                        CType(intTitleWidth, Single), CType(intTitleHeight, Single)))
 
                     'Draw Author
                     intAuthorHeight = CType(Math.Ceiling(dsBooksRow.tblAuthorRow.fldAuthor.Length / intCharAuthor) * fntHeader.Height, Integer)
@@ -246,13 +245,13 @@ Partial Public Class frmPrintDocuments
 
                         If dsBooksRow.fldAuthor = dsAuthorRow.fldAuthorID Then
 
-                            intMaxRows = CType(Math.Ceiling(dsBooksRow.fldTitle.Length / intCharHoriz) * fntHeader.Height, Integer)
-                            intTempHeight = intMaxRows
+                            intTitleHeight = CType(Math.Ceiling(dsBooksRow.fldTitle.Length / intCharTitle) * fntHeader.Height, Integer)
+                            intTempHeight = intTitleHeight
 
                             'Draw Title
                             e.Graphics.DrawString(dsBooksRow.fldTitle, fntHeader, Brushes.Black, _
                                 New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
-                                CType(intTitleWidth, Single), CType(intMaxRows, Single)))
+                                CType(intTitleWidth, Single), CType(intTitleHeight, Single)))
 
                             'Draw Genre
                             intAuthorHeight = CType(Math.Ceiling(dsBooksRow.tblGenreRow.fldGenre.Length / intCharAuthor) * fntHeader.Height, Integer)
@@ -354,12 +353,12 @@ Partial Public Class frmPrintDocuments
                         mintCurrentRow += 1
 
                         If dsBooksRow.fldBinding = dsBindingRow.fldBindingID Then
-                            intMaxRows = CType(Math.Ceiling(dsBooksRow.fldTitle.Length / intCharHoriz) * fntHeader.Height, Integer)
-                            intTempHeight = intMaxRows
+                            intTitleHeight = CType(Math.Ceiling(dsBooksRow.fldTitle.Length / intCharTitle) * fntHeader.Height, Integer)
+                            intTempHeight = intTitleHeight
                             'Draw Title
                             e.Graphics.DrawString(dsBooksRow.fldTitle, fntHeader, Brushes.Black, _
                                 New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
-                                CType(intTitleWidth, Single), CType(intMaxRows, Single)))
+                                CType(intTitleWidth, Single), CType(intTitleHeight, Single)))
 
                             'Draw Author
                             intAuthorHeight = CType(Math.Ceiling(dsBooksRow.tblAuthorRow.fldAuthor.Length / intCharAuthor) * fntHeader.Height, Integer)
@@ -455,12 +454,12 @@ Partial Public Class frmPrintDocuments
                         mintCurrentRow += 1
 
                         If dsBooksRow.fldGenre = dsGenreRow.fldGenreID Then
-                            intMaxRows = CType(Math.Ceiling(dsBooksRow.fldTitle.Length / intCharHoriz) * fntHeader.Height, Integer)
-                            intTempHeight = intMaxRows
+                            intTitleHeight = CType(Math.Ceiling(dsBooksRow.fldTitle.Length / intCharTitle) * fntHeader.Height, Integer)
+                            intTempHeight = intTitleHeight
                             'Draw Title
                             e.Graphics.DrawString(dsBooksRow.fldTitle, fntHeader, Brushes.Black, _
                                 New RectangleF(CType(intSideMargin, Single), CType(tempLine, Single), _
-                                CType(intTitleWidth, Single), CType(intMaxRows, Single)))
+                                CType(intTitleWidth, Single), CType(intTitleHeight, Single)))
 
                             'Draw Author
                             intAuthorHeight = CType(Math.Ceiling(dsBooksRow.tblAuthorRow.fldAuthor.Length / intCharAuthor) * fntHeader.Height, Integer)
