@@ -72,7 +72,7 @@ Partial Public Class frmPrintDocuments
         Dim dsBooksRow As DsBooks.tblBooksRow
         Dim dsGenreRow As DsBooks.tblGenreRow
         Dim FmtStr As New StringFormat
-        Dim intAuthorLoop As Integer
+        Dim intBookLoop As Integer
         Dim intAuthorHeight As Integer
         Dim intTitleHeight As Integer
         Dim intTempHeight As Integer
@@ -236,8 +236,8 @@ Partial Public Class frmPrintDocuments
                         Exit For
                     End If
 
-                    For intAuthorLoop = mintCurrentRow To mdsBooks.tblBooks.Rows.Count - 1
-                        dsBooksRow = CType(mdsBooks.tblBooks.Rows(intAuthorLoop), DsBooks.tblBooksRow)
+                    For intBookLoop = mintCurrentRow To mdsBooks.tblBooks.Rows.Count - 1
+                        dsBooksRow = CType(mdsBooks.tblBooks.Rows(intBookLoop), DsBooks.tblBooksRow)
                         ' The counter moves before the match test, so a page break resumes at the
                         ' book after the last one drawn. Books that do not match are passed over
                         ' for this group.
@@ -348,8 +348,8 @@ Partial Public Class frmPrintDocuments
                         Exit For
                     End If
 
-                    For intAuthorLoop = mintCurrentRow To mdsBooks.tblBooks.Rows.Count - 1
-                        dsBooksRow = CType(mdsBooks.tblBooks.Rows(intAuthorLoop), DsBooks.tblBooksRow)
+                    For intBookLoop = mintCurrentRow To mdsBooks.tblBooks.Rows.Count - 1
+                        dsBooksRow = CType(mdsBooks.tblBooks.Rows(intBookLoop), DsBooks.tblBooksRow)
                         mintCurrentRow += 1
 
                         If dsBooksRow.fldBinding = dsBindingRow.fldBindingID Then
@@ -449,8 +449,8 @@ Partial Public Class frmPrintDocuments
                         Exit For
                     End If
 
-                    For intAuthorLoop = mintCurrentRow To mdsBooks.tblBooks.Rows.Count - 1
-                        dsBooksRow = CType(mdsBooks.tblBooks.Rows(intAuthorLoop), DsBooks.tblBooksRow)
+                    For intBookLoop = mintCurrentRow To mdsBooks.tblBooks.Rows.Count - 1
+                        dsBooksRow = CType(mdsBooks.tblBooks.Rows(intBookLoop), DsBooks.tblBooksRow)
                         mintCurrentRow += 1
 
                         If dsBooksRow.fldGenre = dsGenreRow.fldGenreID Then
