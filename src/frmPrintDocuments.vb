@@ -549,14 +549,14 @@ Partial Public Class frmPrintDocuments
     End Sub
 
     Private Sub tlbPreview_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbPreview.ButtonClick
-        Dim intResult As System.Windows.Forms.DialogResult
+        Dim dlgResult As System.Windows.Forms.DialogResult
         Dim intCopies As Integer
         ' Tag is compared as text, so these cases must match the Tag strings set on the toolbar
         ' buttons in the designer.
         Select Case e.Button.Tag
             Case "Print"
-                intResult = PrintDialogPreview.ShowDialog()
-                If intResult = DialogResult.OK Then
+                dlgResult = PrintDialogPreview.ShowDialog()
+                If dlgResult = DialogResult.OK Then
                     pdPreview.PrinterSettings = PrintDialogPreview.PrinterSettings
                     ' Under Mono the preview control leaves its own preview controller on the
                     ' document, so printing needs a controller that sends the pages to the printer.
