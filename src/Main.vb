@@ -74,8 +74,6 @@ Module Main
             Dim xmlNodeList As XmlNodeList = xmlDocument.SelectNodes("/XML_DIZ_INFO/Program_Info")
             Dim xmlNode As XmlNode = xmlNodeList(0)
 
-            Dim xmlIterator As XmlNode
-
             'Get Version Number
             gProgramInfo.ProgramVersion = xmlNode.ChildNodes(1).InnerText
 
@@ -88,8 +86,7 @@ Module Main
             gProgramInfo.ProgramImprovements = xmlNode.ChildNodes(11).InnerText
 
             'Get Program Size
-            xmlIterator = xmlNode.ChildNodes(15)
-            gProgramInfo.ProgramSize = xmlIterator.ChildNodes(3).InnerText
+            gProgramInfo.ProgramSize = xmlNode.ChildNodes(15).ChildNodes(3).InnerText
 
             'Get Download Location
             xmlNodeList = xmlDocument.SelectNodes("/XML_DIZ_INFO/Web_Info")
