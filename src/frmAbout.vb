@@ -19,7 +19,7 @@ Public Class frmAbout
         ' The assembly must carry an AssemblyCopyrightAttribute; if it has none, indexing the
         ' empty result with (0) throws.
         Dim myCopyrightAttribute As System.Reflection.AssemblyCopyrightAttribute = CType(myAssembly.GetCustomAttributes(GetType(System.Reflection.AssemblyCopyrightAttribute), False)(0), System.Reflection.AssemblyCopyrightAttribute)
-        Me.lblCopyRight.Text = myCopyrightAttribute.Copyright.ToString()
+        Me.lblCopyRight.Text = myCopyrightAttribute.Copyright
         Me.lblVersion.Text = "Version: " & Windows.Forms.Application.ProductVersion()
 
         If gblnActivated = True Then

@@ -528,7 +528,7 @@ Partial Public Class frmPrintDocuments
             e.HasMorePages = False
             ' Set after the last page, so the page spinner cannot go past the page count. It is
             ' set again on every full render.
-            numPage.Maximum = CType(mintCurrentPage, Decimal)
+            numPage.Maximum = mintCurrentPage
         End If
 
         fntHeader.Dispose()

@@ -11,7 +11,7 @@ Public Class frmUpdate
     End Sub
 
     Private Sub frmUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblCurrentVersion.Text = Application.ProductVersion.ToString
+        lblCurrentVersion.Text = Application.ProductVersion
         lblNewVersion.Text = gProgramInfo.ProgramVersion
         lblProgramSize.Text = gProgramInfo.ProgramSize & " kB"
         txtImprovements.Text = gProgramInfo.ProgramImprovements
